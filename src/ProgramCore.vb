@@ -37,10 +37,10 @@ Public Class ProgramCore
 
         'Check for updates
         Try
-            If Core.CheckForInternetConnection("https://updates.example") Then
+            If Core.CheckForInternetConnection(My.Settings.UpdateServer) Then
 
                 Dim update As New Net.WebClient
-                Dim updateStream As New IO.StreamReader(update.OpenRead("https://updates.example/software_updates/ExArchivingVersion.ini"))
+                Dim updateStream As New IO.StreamReader(update.OpenRead(My.Settings.UpdateServer & "/software_updates/ExArchivingVersion.ini"))
                 ' The array starts at 1, so updateInfo(n) is line n of the version file. If the
                 ' file has too few lines, the lookups throw and the empty Catch ends the check
                 ' silently.
@@ -64,7 +64,7 @@ Public Class ProgramCore
                 ElseIf Val(updateInfo(10)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
                     'beta
                     Link = updateInfo(11)
-                    newversion = updateInfo(10)
+                    newversion = updateInfo(9)
                     updatetype = "[Beta]"
 
                 Else
@@ -98,10 +98,10 @@ Public Class ProgramCore
     ''' </summary>
     Public Sub RealTimeUpdateCheck()
         Try
-            If Core.CheckForInternetConnection("https://updates.example") Then
+            If Core.CheckForInternetConnection(My.Settings.UpdateServer) Then
 
                 Dim update As New Net.WebClient
-                Dim updateStream As New IO.StreamReader(update.OpenRead("https://updates.example/software_updates/ExArchivingVersion.ini"))
+                Dim updateStream As New IO.StreamReader(update.OpenRead(My.Settings.UpdateServer & "/software_updates/ExArchivingVersion.ini"))
                 Dim updateInfo = GetUpdataData(updateStream)
 
                 'Verify

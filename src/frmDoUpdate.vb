@@ -8,7 +8,7 @@ Public Class frmDoUpdate
 
     Private Sub doUpdate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If __runTime = 1 Then Exit Sub Else __runTime = 1
-        If Core.CheckForInternetConnection("https://www.updatehost.example") = False Then
+        If Core.CheckForInternetConnection(My.Settings.UpdateHost) = False Then
             MetroMessageBox.Show(Me, "Updating failed: no stable network connection found", "ExArchiving Update", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             UpdateRunning = 0
             Me.Close()
@@ -31,7 +31,7 @@ Public Class frmDoUpdate
         End If
 
         Try
-            If IO.File.Exists(appdata + "\ExArchiving\updater\update.exe") Then
+            If File.Exists(appdata + "\ExArchiving\updater\update.exe") Then
                 File.Delete(appdata + "\ExArchiving\updater\update.exe")
             End If
         Catch ex As Exception
@@ -56,7 +56,7 @@ Public Class frmDoUpdate
     End Sub
 
     Private Sub DownloadUpdater_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
-        If IO.File.Exists(appdata + "\ExArchiving\updater\update.exe") Then
+        If File.Exists(appdata + "\ExArchiving\updater\update.exe") Then
             __downloadClient.Dispose()
             Try
                 If __cancelUpdate = 0 Then
