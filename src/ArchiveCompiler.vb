@@ -122,6 +122,7 @@ Public Class ArchiveCompiler
             End If
             c += 1
         Loop
+        reader.Close()
 
         'Rewrite File
 

@@ -61,10 +61,10 @@ Public Class ProgramCore
                     newversion = updateInfo(6)
                     updatetype = "[Functional]"
 
-                ElseIf Val(updateInfo(10)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
+                ElseIf Val(updateInfo(11)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
                     'beta
-                    Link = updateInfo(11)
-                    newversion = updateInfo(9)
+                    Link = updateInfo(12)
+                    newversion = updateInfo(10)
                     updatetype = "[Beta]"
 
                 Else
@@ -113,7 +113,7 @@ Public Class ProgramCore
                     'functional
                     UpdateCheckResult = 3
 
-                ElseIf Val(updateInfo(10)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
+                ElseIf Val(updateInfo(11)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
                     'beta
                     UpdateCheckResult = 4
                 Else

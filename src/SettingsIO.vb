@@ -179,8 +179,9 @@ Public Class SettingsIO
     End Sub
 
     Public Sub ImportSettings(ByVal Path As String)
+        Dim reader As IO.StreamReader = Nothing
         Try
-            Dim reader As New IO.StreamReader(Path)
+            reader = New IO.StreamReader(Path)
             'read
             frmMain.txtTitle.Text = reader.ReadLine
             frmMain.txtDescription.Text = reader.ReadLine
@@ -207,6 +208,7 @@ Public Class SettingsIO
 
             reader.Close()
         Catch ex As Exception
+            If reader IsNot Nothing Then reader.Close()
             ' Fields read before the failing line keep their new values.
             MetroMessageBox.Show(frmMain, "Invalid settings file", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -52,7 +52,7 @@ Public Class frmDoUpdate
         Dim percentage As Double = bytesIn / totalBytes * 100
 
         lblDownloaded.Text = Convert.ToString(Convert.ToInt32(bytesIn / 1024 / 1024)) + " / " + Convert.ToString(Convert.ToInt32(totalBytes / 1024 / 1024)) + " MB"
-        prgDownload.Value = Integer.Parse(Math.Truncate(percentage).ToString)
+        If totalBytes > 0 Then prgDownload.Value = Integer.Parse(Math.Truncate(percentage).ToString)
     End Sub
 
     Private Sub DownloadUpdater_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
@@ -71,7 +71,7 @@ Public Class frmDoUpdate
             Exit Sub
 ExitApplication:
             EXIT_APPLICATION(0)
-        Else
+        ElseIf __cancelUpdate = 0 Then
             MetroMessageBox.Show(Me, "Updating failed: download error (file not found)", "ExArchiving Update", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             StopUpdate(False)
             Me.Close()

@@ -10,7 +10,7 @@ Public Class UpdateTests
     Private Shared Function VersionFile(server As LocalServer, critical As Integer, functional As Integer, beta As Integer) As Byte()
         Dim build = ExArchiving.My.MyProject.Application.Info.Version.Build
         Dim link = server.Url & "/update.exe"
-        Return Encoding.ASCII.GetBytes(String.Join(vbLf, {"ExArchiving", "2.0 critical", build + critical, link, "", "1.5 functional", build + functional, link, "1.6 beta", build + beta, link}))
+        Return Encoding.ASCII.GetBytes(String.Join(vbLf, {"ExArchiving", "2.0 critical", build + critical, link, "", "1.5 functional", build + functional, link, "", "1.6 beta", build + beta, link}))
     End Function
 
     <Theory>
@@ -18,6 +18,7 @@ Public Class UpdateTests
     <InlineData(1, 0, 1, 0, UpdateConstants.FUNCTIONAL_UPDATE)>
     <InlineData(2, 0, 1, 0, UpdateConstants.NO_UPDATE)>
     <InlineData(3, 0, 0, 1, UpdateConstants.BETA_UPDATE)>
+    <InlineData(3, 0, 0, 0, UpdateConstants.NO_UPDATE)>
     <InlineData(1, 0, 0, 1, UpdateConstants.NO_UPDATE)>
     Public Sub OnDemandCheckFollowsLevel(level As Integer, critical As Integer, functional As Integer, beta As Integer, expected As Integer)
         Using session As New ProgramSession, server As New LocalServer
