@@ -44,7 +44,7 @@ Public Class ProgramCore
                 ' The array starts at 1, so updateInfo(n) is line n of the version file. If the
                 ' file has too few lines, the lookups throw and the empty Catch ends the check
                 ' silently.
-                Dim updateInfo = GetUpdataData(updateStream)
+                Dim updateInfo = GetUpdateData(updateStream)
                 Dim newversion As String = Nothing
                 Dim updatetype As String = Nothing
 
@@ -102,7 +102,7 @@ Public Class ProgramCore
 
                 Dim update As New Net.WebClient
                 Dim updateStream As New IO.StreamReader(update.OpenRead(My.Settings.UpdateServer & "/software_updates/ExArchivingVersion.ini"))
-                Dim updateInfo = GetUpdataData(updateStream)
+                Dim updateInfo = GetUpdateData(updateStream)
 
                 'Verify
 
@@ -132,7 +132,7 @@ Public Class ProgramCore
         UpdateCheckResult = 1
     End Sub
 
-    Public Function GetUpdataData(ByVal updateStream As IO.StreamReader) As String()
+    Public Function GetUpdateData(ByVal updateStream As IO.StreamReader) As String()
         Dim updateInfo() As String = Nothing
         Dim count As Integer = 1
         Do Until updateStream.EndOfStream

@@ -45,7 +45,7 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub VersionFileLinesAreNumberedFromOne()
-        Dim lines = Core.GetUpdataData(New StreamReader(New MemoryStream(Encoding.ASCII.GetBytes("a" & vbLf & "b" & vbLf & "c"))))
+        Dim lines = Core.GetUpdateData(New StreamReader(New MemoryStream(Encoding.ASCII.GetBytes("a" & vbLf & "b" & vbLf & "c"))))
 
         Assert.Equal({Nothing, "a", "b", "c"}, lines)
     End Sub
