@@ -30,8 +30,8 @@ Public Class ProgramCore
     End Sub
 
     Public Sub UpdateCheck()
-        ' Nothing compares as the type's default, so a stored level of 0 turns the check off.
-        If AutoUpdate = Nothing Then
+        ' A stored level of 0 turns the check off.
+        If AutoUpdate = UpdateConstants.INSTALLNO_UPDATES Then
             Exit Sub
         End If
 
@@ -55,13 +55,13 @@ Public Class ProgramCore
                     Link = updateInfo(4)
                     newversion = updateInfo(2)
                     updatetype = "[Critical]"
-                ElseIf Val(updateInfo(7)) > My.Application.Info.Version.Build AndAlso AutoUpdate <> 2 Then
+                ElseIf Val(updateInfo(7)) > My.Application.Info.Version.Build AndAlso AutoUpdate <> UpdateConstants.INSTALLSEC_UPDATES Then
                     'functional
                     Link = updateInfo(8)
                     newversion = updateInfo(6)
                     updatetype = "[Functional]"
 
-                ElseIf Val(updateInfo(11)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
+                ElseIf Val(updateInfo(11)) > My.Application.Info.Version.Build AndAlso AutoUpdate = UpdateConstants.INSTALLBETA_UPDATES Then
                     'beta
                     Link = updateInfo(12)
                     newversion = updateInfo(10)
@@ -108,16 +108,16 @@ Public Class ProgramCore
 
                 If Val(updateInfo(3)) > My.Application.Info.Version.Build Then
                     'critical
-                    UpdateCheckResult = 2
-                ElseIf Val(updateInfo(7)) > My.Application.Info.Version.Build AndAlso AutoUpdate <> 2 Then
+                    UpdateCheckResult = UpdateConstants.CRITICAL_UPDATE
+                ElseIf Val(updateInfo(7)) > My.Application.Info.Version.Build AndAlso AutoUpdate <> UpdateConstants.INSTALLSEC_UPDATES Then
                     'functional
-                    UpdateCheckResult = 3
+                    UpdateCheckResult = UpdateConstants.FUNCTIONAL_UPDATE
 
-                ElseIf Val(updateInfo(11)) > My.Application.Info.Version.Build AndAlso AutoUpdate = 3 Then
+                ElseIf Val(updateInfo(11)) > My.Application.Info.Version.Build AndAlso AutoUpdate = UpdateConstants.INSTALLBETA_UPDATES Then
                     'beta
-                    UpdateCheckResult = 4
+                    UpdateCheckResult = UpdateConstants.BETA_UPDATE
                 Else
-                    UpdateCheckResult = 1
+                    UpdateCheckResult = UpdateConstants.NO_UPDATE
                 End If
 
                 ' Leaves before the fallback below would overwrite the result.
@@ -125,11 +125,11 @@ Public Class ProgramCore
             End If
             'Disable errors
         Catch
-            UpdateCheckResult = 1
+            UpdateCheckResult = UpdateConstants.NO_UPDATE
             Exit Sub
         End Try
         ' Reached when the server cannot be opened.
-        UpdateCheckResult = 1
+        UpdateCheckResult = UpdateConstants.NO_UPDATE
     End Sub
 
     Public Function GetUpdateData(ByVal updateStream As IO.StreamReader) As String()

@@ -38,7 +38,7 @@ Public Class SettingsIO
         winame.WriteLine("autoupdate=1")
         winame.Close()
 
-        AutoUpdate = 1
+        AutoUpdate = UpdateConstants.INSTALLSECFUNC_UPDATES
 
         frmUpdateSetup.Show()
 

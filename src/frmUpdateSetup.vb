@@ -4,14 +4,14 @@ Public Class frmUpdateSetup
 
         ' Stored codes are 0 no updates, 1 all, 2 important only, 3 beta; any other value leaves
         ' every button unchecked.
-        If AutoUpdate = 1 Then
-            SelectRND(1)
-        ElseIf AutoUpdate = 2 Then
-            SelectRND(2)
-        ElseIf AutoUpdate = 0 Then
-            SelectRND(0)
-        ElseIf AutoUpdate = 3 Then
-            SelectRND(3)
+        If AutoUpdate = UpdateConstants.INSTALLSECFUNC_UPDATES Then
+            SelectRND(UpdateConstants.INSTALLSECFUNC_UPDATES)
+        ElseIf AutoUpdate = UpdateConstants.INSTALLSEC_UPDATES Then
+            SelectRND(UpdateConstants.INSTALLSEC_UPDATES)
+        ElseIf AutoUpdate = UpdateConstants.INSTALLNO_UPDATES Then
+            SelectRND(UpdateConstants.INSTALLNO_UPDATES)
+        ElseIf AutoUpdate = UpdateConstants.INSTALLBETA_UPDATES Then
+            SelectRND(UpdateConstants.INSTALLBETA_UPDATES)
         End If
 
     End Sub
@@ -22,22 +22,22 @@ Public Class frmUpdateSetup
     ''' </summary>
     Private Sub SelectRND(ByVal InstallVar As Integer)
 
-        If InstallVar = 1 Then
+        If InstallVar = UpdateConstants.INSTALLSECFUNC_UPDATES Then
             rndSafe.Checked = True
             rndSafe2.Checked = False
             rndUnsafe.Checked = False
             rndBeta.Checked = False
-        ElseIf InstallVar = 2 Then
+        ElseIf InstallVar = UpdateConstants.INSTALLSEC_UPDATES Then
             rndSafe.Checked = False
             rndSafe2.Checked = True
             rndUnsafe.Checked = False
             rndBeta.Checked = False
-        ElseIf InstallVar = 0 Then
+        ElseIf InstallVar = UpdateConstants.INSTALLNO_UPDATES Then
             rndSafe.Checked = False
             rndSafe2.Checked = False
             rndUnsafe.Checked = True
             rndBeta.Checked = False
-        ElseIf InstallVar = 3 Then
+        ElseIf InstallVar = UpdateConstants.INSTALLBETA_UPDATES Then
             rndSafe.Checked = False
             rndSafe2.Checked = False
             rndUnsafe.Checked = False
@@ -48,26 +48,20 @@ Public Class frmUpdateSetup
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
-        Dim AutoStr As Integer
-
         ' If no button is checked, nothing is saved and the dialog still closes. The setup file is
         ' written before AutoUpdate changes.
         If rndSafe.Checked = True Then
-            AutoStr = 1
-            Call IO.WriteLineSetup(1, "autoupdate=" & AutoStr.ToString)
-            AutoUpdate = 1
+            Call IO.WriteLineSetup(1, "autoupdate=" & UpdateConstants.INSTALLSECFUNC_UPDATES)
+            AutoUpdate = UpdateConstants.INSTALLSECFUNC_UPDATES
         ElseIf rndSafe2.Checked = True Then
-            AutoStr = 2
-            Call IO.WriteLineSetup(1, "autoupdate=" & AutoStr.ToString)
-            AutoUpdate = 2
+            Call IO.WriteLineSetup(1, "autoupdate=" & UpdateConstants.INSTALLSEC_UPDATES)
+            AutoUpdate = UpdateConstants.INSTALLSEC_UPDATES
         ElseIf rndUnsafe.Checked = True Then
-            AutoStr = 0
-            Call IO.WriteLineSetup(1, "autoupdate=" & AutoStr.ToString)
-            AutoUpdate = 0
+            Call IO.WriteLineSetup(1, "autoupdate=" & UpdateConstants.INSTALLNO_UPDATES)
+            AutoUpdate = UpdateConstants.INSTALLNO_UPDATES
         ElseIf rndBeta.Checked = True Then
-            AutoStr = 3
-            Call IO.WriteLineSetup(1, "autoupdate=" & AutoStr.ToString)
-            AutoUpdate = 3
+            Call IO.WriteLineSetup(1, "autoupdate=" & UpdateConstants.INSTALLBETA_UPDATES)
+            AutoUpdate = UpdateConstants.INSTALLBETA_UPDATES
         End If
 
         Me.Close()
