@@ -54,7 +54,7 @@ Public Class ArchiveCompiler
         If CompileData.showProgress Then parameters.CompilerOptions += " /define:SHOW_EXTRACTION_PROGRESS"
 
         If Not String.IsNullOrEmpty(CompileData.IconImageLocation) Then
-            parameters.CompilerOptions += Convert.ToString(" /win32icon:""") & CompileData.IconImageLocation & """"
+            parameters.CompilerOptions += " /win32icon:""" & CompileData.IconImageLocation & """"
         End If
 
         parameters.ReferencedAssemblies.Add("System.dll")

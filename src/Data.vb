@@ -140,8 +140,7 @@ Public Module Data
             ' Copies the current values of frmMain's controls when this is built. Later edits on
             ' the form don't change this object, so it must be built on the UI thread once the
             ' form has its values.
-            Dim _appDefaultExtractToPath As String = frmMain.txtExtractTo.Text
-            __ExtractDefaultPath = _appDefaultExtractToPath
+            __ExtractDefaultPath = frmMain.txtExtractTo.Text
 
             If frmMain.chkShowExPrg.CheckState = CheckState.Checked Then
                 __showProgress = True

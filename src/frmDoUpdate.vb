@@ -47,12 +47,12 @@ Public Class frmDoUpdate
     End Sub
 
     Private Sub DownloadUpdater_ProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs)
-        Dim bytesIn As Double = Double.Parse(e.BytesReceived.ToString)
-        Dim totalBytes As Double = Double.Parse(e.TotalBytesToReceive.ToString)
+        Dim bytesIn As Double = e.BytesReceived
+        Dim totalBytes As Double = e.TotalBytesToReceive
         Dim percentage As Double = bytesIn / totalBytes * 100
 
-        lblDownloaded.Text = Convert.ToString(Convert.ToInt32(bytesIn / 1024 / 1024)) + " / " + Convert.ToString(Convert.ToInt32(totalBytes / 1024 / 1024)) + " MB"
-        If totalBytes > 0 Then prgDownload.Value = Integer.Parse(Math.Truncate(percentage).ToString)
+        lblDownloaded.Text = Convert.ToInt32(bytesIn / 1024 / 1024) & " / " & Convert.ToInt32(totalBytes / 1024 / 1024) & " MB"
+        If totalBytes > 0 Then prgDownload.Value = Math.Truncate(percentage)
     End Sub
 
     Private Sub DownloadUpdater_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
@@ -80,9 +80,7 @@ ExitApplication:
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        Dim Cancel As Integer
-        Cancel = MetroMessageBox.Show(Me, "Cancel update?", "ExArchiving Update", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        If Cancel = vbYes Then
+        If MetroMessageBox.Show(Me, "Cancel update?", "ExArchiving Update", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             StopUpdate(True)
             Me.Close()
             Exit Sub
