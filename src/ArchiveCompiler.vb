@@ -98,27 +98,27 @@ Public Class ArchiveCompiler
 
         'Write AssemblyInfo as new line to file
         'Read File
-        Dim settings() As String = Nothing
+        Dim lines() As String = Nothing
         'Add Assembly Info
         Dim c As Integer = 0
-        Dim w As Boolean = False
+        Dim assemblyInfoAdded As Boolean = False
         Dim reader As New IO.StreamReader(sourceFile)
         Do Until reader.EndOfStream
-            ReDim Preserve settings(c)
-            settings(c) = reader.ReadLine
-            If settings(c).ToLower.Contains("namespace") AndAlso w = False Then
+            ReDim Preserve lines(c)
+            lines(c) = reader.ReadLine
+            If lines(c).ToLower.Contains("namespace") AndAlso assemblyInfoAdded = False Then
                 ' Appended to the previous line, so "namespace" must not appear on the template's
                 ' first line.
-                settings(c - 1) &= AssemblyInfo
-                w = True
+                lines(c - 1) &= AssemblyInfo
+                assemblyInfoAdded = True
             End If
-            If settings(c).Contains("string defaultExtractPath") Then
+            If lines(c).Contains("string defaultExtractPath") Then
                 ' The whole line is replaced, so anything else on it is dropped.
-                settings(c) = "string defaultExtractPath = @""" & EscapeVerbatimLiteral(extractToDefaultPath) & """;"
-            ElseIf settings(c).Contains("const string beginPromptText") Then
-                settings(c) = "const string beginPromptText = @""" & EscapeVerbatimLiteral(beginPromptText) & """;"
-            ElseIf settings(c).Contains("const string finishMessageText") Then
-                settings(c) = "const string finishMessageText = @""" & EscapeVerbatimLiteral(finishMessageText) & """;"
+                lines(c) = "string defaultExtractPath = @""" & EscapeVerbatimLiteral(extractToDefaultPath) & """;"
+            ElseIf lines(c).Contains("const string beginPromptText") Then
+                lines(c) = "const string beginPromptText = @""" & EscapeVerbatimLiteral(beginPromptText) & """;"
+            ElseIf lines(c).Contains("const string finishMessageText") Then
+                lines(c) = "const string finishMessageText = @""" & EscapeVerbatimLiteral(finishMessageText) & """;"
             End If
             c += 1
         Loop
@@ -127,14 +127,14 @@ Public Class ArchiveCompiler
         'Rewrite File
 
         c = 0
-        ' The template must have at least one line; otherwise settings stays Nothing.
+        ' The template must have at least one line; otherwise lines stays Nothing.
         Dim writer As New IO.StreamWriter(newSourceFile, False)
-        Do While c < settings.Length
-            writer.WriteLine(settings(c))
+        Do While c < lines.Length
+            writer.WriteLine(lines(c))
             c += 1
         Loop
         writer.Close()
-        settings = Nothing
+        lines = Nothing
     End Sub
 
     ''' <summary>

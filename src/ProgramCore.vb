@@ -148,17 +148,17 @@ Public Class ProgramCore
     ''' The current process always matches its own name, so a normal return holds at least one path.
     ''' </summary>
     Public Function GetProcessFullPath() As String()
-        Dim ExArchivingProc() As String = Nothing
+        Dim processPaths() As String = Nothing
         Dim count = 0
         For Each proc As Process In Process.GetProcesses
             If proc.ProcessName = Diagnostics.Process.GetCurrentProcess.ProcessName Then
-                ReDim Preserve ExArchivingProc(count)
-                ExArchivingProc(count) = proc.Modules(0).FileName
+                ReDim Preserve processPaths(count)
+                processPaths(count) = proc.Modules(0).FileName
                 count += 1
             End If
         Next
 
-        Return ExArchivingProc
+        Return processPaths
     End Function
 
     ''' <summary>

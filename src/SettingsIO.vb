@@ -34,9 +34,9 @@ Public Class SettingsIO
             System.IO.Directory.CreateDirectory(appdata & "\ExArchiving")
         End If
         ' Overwrites any existing file, resets the level to 1 and opens the setup form.
-        Dim winame As New IO.StreamWriter(appdata & "\ExArchiving\ExArchiving.ini")
-        winame.WriteLine("autoupdate=1")
-        winame.Close()
+        Dim writer As New IO.StreamWriter(appdata & "\ExArchiving\ExArchiving.ini")
+        writer.WriteLine("autoupdate=1")
+        writer.Close()
 
         AutoUpdate = UpdateConstants.INSTALLSECFUNC_UPDATES
 
