@@ -89,7 +89,7 @@ Public Class SettingsIO
     End Sub
 
     ''' <summary>
-    ''' True means corrupt; Return Nothing yields False. The line without its last character must
+    ''' True means corrupt. The line without its last character must
     ''' equal "autoupdate=" ignoring case, so "autoupdate=12" is rejected. An empty line makes
     ''' Substring throw, which is also treated as corrupt.
     ''' </summary>
@@ -103,7 +103,7 @@ Public Class SettingsIO
             Return True
         End Try
 
-        Return Nothing
+        Return False
     End Function
 
     Public Sub WriteLineSetup(ByVal linenumber As Integer, ByVal value As String)
